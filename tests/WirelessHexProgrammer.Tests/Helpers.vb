@@ -103,7 +103,7 @@ Friend NotInheritable Class GatewayProcess
                                                End Sub
         process.Start()
         process.BeginOutputReadLine()
-        If Not Ui.WaitFor(Function() Received("gateway for node")) Then Throw New InvalidOperationException("the gateway stand-in did not start")
+        If Not SpinWait.SpinUntil(Function() Received("gateway for node"), 5000) Then Throw New InvalidOperationException("the gateway stand-in did not start")
     End Sub
 
     Function Received(text As String) As Boolean
