@@ -81,10 +81,6 @@ Public Class Form1Tests
                        Assert.False(form.TopMost)
                        Assert.Equal(New Size(600, 520), form.Size)
                    End Sub)
-        Ui.Run(Sub()
-                   AppSettings.Default.Reset()
-                   AppSettings.Default.Save()
-               End Sub)
     End Sub
 
     <Fact>
