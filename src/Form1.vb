@@ -166,8 +166,9 @@ Public Class Form1
                         Dim arrLine() As String = IO.File.ReadAllLines(TextBox_filePath.Text)
                         Dim i As Integer = 0 'linecounter
                         Dim seqCnt As Integer = 0
-                        ' This budget covers the whole transfer and is never refilled: two NOKs or
-                        ' timeouts in total are tolerated, the third ends the run.
+                        ' This budget covers the whole transfer and is never refilled: two NOKs,
+                        ' timeouts or failed closing handshakes in total are tolerated, the third
+                        ' ends the run.
                         Dim retries As Integer = 2
 
                         ProgressBar1.Maximum = arrLine.Length ' progressbar
@@ -251,9 +252,9 @@ Public Class Form1
 
                                 'update time in stopwatch-label
                                 Dim stopWatchTs As TimeSpan = stopWatch.Elapsed
-                                ' Minutes, seconds and hundredths: 65.347 s shows "01:05.35" (347
-                                ' ms / 10 = 34.7, rounded). Hours are not shown.
-                                Dim stopwatchDisplay As String = String.Format("{0:00}:{1:00}.{2:00}", stopWatchTs.Minutes, stopWatchTs.Seconds, stopWatchTs.Milliseconds / 10)
+                                ' Minutes, seconds and hundredths: 65.347 s shows "01:05.34" (347
+                                ' ms \ 10 = 34). Hours are not shown.
+                                Dim stopwatchDisplay As String = String.Format("{0:00}:{1:00}.{2:00}", stopWatchTs.Minutes, stopWatchTs.Seconds, stopWatchTs.Milliseconds \ 10)
                                 Label_stopwatch.Text = stopwatchDisplay
 
                                 ' write point to TextBox
@@ -261,11 +262,16 @@ Public Class Form1
 
                             Else ' only the last hex-line ...
                                 ' If the closing handshake fails, i stays on the EOF line, so the
-                                ' next pass asks again.
+                                ' next pass asks again while retries are left.
                                 If waitForHandshake(True) Then ' wait for response after last hex-line
                                     TextBox_StatusMessage.AppendText("Success." + vbCrLf)
                                     RichTextBox_RxTx.ScrollToCaret()
                                     Exit Do 'end programming No3
+                                ElseIf retries > 0 Then
+                                    retries -= 1
+                                Else
+                                    TextBox_StatusMessage.AppendText("Programming aborted." + vbCrLf)
+                                    Exit Do
                                 End If
                             End If
                             ' i can point past a merged block here, so the bar counts lines, not
@@ -380,12 +386,17 @@ Public Class Form1
 
                                 'update time in stopwatch-label
                                 Dim stopWatchTs As TimeSpan = stopWatch.Elapsed
-                                Dim stopwatchDisplay As String = String.Format("{0:00}:{1:00}.{2:00}", stopWatchTs.Minutes, stopWatchTs.Seconds, stopWatchTs.Milliseconds / 10)
+                                Dim stopwatchDisplay As String = String.Format("{0:00}:{1:00}.{2:00}", stopWatchTs.Minutes, stopWatchTs.Seconds, stopWatchTs.Milliseconds \ 10)
                                 Label_stopwatch.Text = stopwatchDisplay
                             Else ' only the last hex-line ...
                                 If waitForHandshake(True) Then ' wait for response after last hex-line
                                     TextBox_StatusMessage.AppendText("Success." + vbCrLf)
                                     Exit Do 'end programming No3
+                                ElseIf retries > 0 Then
+                                    retries -= 1
+                                Else
+                                    TextBox_StatusMessage.AppendText("Programming aborted." + vbCrLf)
+                                    Exit Do
                                 End If
                             End If
                             ProgressBar1.Value = i + 1 ' increment progress bar
@@ -618,7 +629,7 @@ Public Class Form1
 
     ' check hex-file and display info
     Private Sub fileCheck()
-        If My.Computer.FileSystem.FileExists(TextBox_filePath.Text) And IO.Path.GetExtension(TextBox_filePath.Text) = ".hex" And ComboBox_lines_per_packet.SelectedIndex > -1 Then
+        If My.Computer.FileSystem.FileExists(TextBox_filePath.Text) AndAlso IO.Path.GetExtension(TextBox_filePath.Text) = ".hex" And ComboBox_lines_per_packet.SelectedIndex > -1 Then
             ' calculate needed packets
             Dim needed_lines As Integer = IO.File.ReadAllLines(TextBox_filePath.Text).Length - 1 ' ignore EOF at end
             Dim hex_lines As Integer = ComboBox_lines_per_packet.SelectedIndex + 1
@@ -693,13 +704,16 @@ Public Class Form1
     ' receive serial data from debugging serial port
     Private Sub SerialPort_Debugging_DataReceived(sender As Object, e As SerialDataReceivedEventArgs) Handles SerialPort_Debugging.DataReceived
         ' Runs on a port thread, not the UI thread. Invoke marshals the update and waits for it,
-        ' so comPuffer_Advanced is shown before the next ReadLine here overwrites it. This port
-        ' keeps the default infinite read timeout, so a partial line blocks until CR LF arrives.
+        ' so comPuffer_Advanced is shown before the next ReadLine here overwrites it. Lines are
+        ' read until no byte waits. This port keeps the default infinite read timeout, so a partial
+        ' line blocks until CR LF arrives.
         ' Errors, such as an Invoke after the form is gone, are dropped.
         Try
             UpdateFormDelegate = New DelegateSub(AddressOf Me.UpdateDisplay)
-            comPuffer_Advanced = SerialPort_Debugging.ReadLine()
-            Me.Invoke(UpdateFormDelegate)
+            Do
+                comPuffer_Advanced = SerialPort_Debugging.ReadLine()
+                Me.Invoke(UpdateFormDelegate)
+            Loop While SerialPort_Debugging.BytesToRead > 0
         Catch ex As Exception
         End Try
     End Sub

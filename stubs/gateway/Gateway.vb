@@ -128,7 +128,8 @@ Module Gateway
             If target = node Then flash.Clear()
             Send(ready)
         ElseIf command = "FLX?EOF" Then
-            Send(ready)
+            ' The node refuses to close a transfer that brought it no data.
+            Send(If(flash.Count > 0, ready, "FLX?NOK"))
             If target = node Then WriteImage(image)
         ElseIf command.StartsWith("FLX:") Then
             Dim parts As String() = command.Split(":"c)

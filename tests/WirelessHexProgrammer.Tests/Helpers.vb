@@ -25,18 +25,18 @@ Friend Module Ui
 
     Sub Run(action As Action)
         Dim failure As ExceptionDispatchInfo = Nothing
-        Using done As New ManualResetEventSlim
-            work.Add(Sub()
-                         Try
-                             action()
-                         Catch ex As Exception
-                             failure = ExceptionDispatchInfo.Capture(ex)
-                         Finally
-                             done.Set()
-                         End Try
-                     End Sub)
-            done.Wait()
-        End Using
+        Dim done As New ManualResetEventSlim
+        work.Add(Sub()
+                     Try
+                         action()
+                     Catch ex As Exception
+                         failure = ExceptionDispatchInfo.Capture(ex)
+                     Finally
+                         done.Set()
+                     End Try
+                 End Sub)
+        ' A form that never gives the UI thread back fails the test instead of stopping the run.
+        If Not done.Wait(TimeSpan.FromMinutes(1)) Then Throw New TimeoutException("the UI thread is still busy")
         If failure IsNot Nothing Then failure.Throw()
     End Sub
 

@@ -44,6 +44,13 @@ Public Class MonitorTests
                            Assert.Equal("", form.TextBox_senden.Text)
                            Assert.Equal("Rx: TO:9:OK", ReceiveLine(form).Text)
 
+                           ' Two answers that wait together are both listed from one receive event.
+                           form.TextBox_senden.Text = "TO:7" & vbCr & "TO:8"
+                           form.Button_send.PerformClick()
+                           Assert.True(Ui.WaitFor(Function() form.SerialPort_Debugging.BytesToRead >= 2 * "TO:7:OK".Length + 4))
+                           ReceiveLine(form)
+                           Assert.True(Ui.WaitFor(Function() form.ListView_advanced.Items(form.ListView_advanced.Items.Count - 1).Text = "Rx: TO:8:OK"))
+
                            form.ComboBox_LineEnd.SelectedItem = "NL+CR"
                            form.Button_TO.PerformClick()
                            Assert.Equal("Rx: TO:5:OK", ReceiveLine(form).Text)

@@ -72,17 +72,32 @@ Public Class ProgrammingTests
         End Using
     End Sub
 
+    Private Shared Function Count(text As String, part As String) As Integer
+        Return text.Split({part}, StringSplitOptions.None).Length - 1
+    End Function
+
     <Fact>
-    Public Sub A_record_with_a_bad_checksum_ends_in_a_timeout_after_two_retries()
+    Public Sub A_bad_checksum_or_a_refused_closing_handshake_ends_the_run_after_two_retries()
         Using gateway As New GatewayProcess(5)
             Ui.Run(Sub()
                        Using form As Form1 = Program(5, "1 (slow)", HexFile(Nothing, checksumDelta:=1))
                            Dim status As String = form.TextBox_StatusMessage.Text
-                           Assert.Equal(2, status.Split({"Timeout: Retrying..."}, StringSplitOptions.None).Length - 1)
+                           Assert.Equal(2, Count(status, "Timeout: Retrying..."))
                            Assert.Contains("Error: Timeout!", status)
                            Assert.DoesNotContain("Success.", status)
                            Assert.False(gateway.Received("Rx FLX:2:"))
                            Assert.False(File.Exists(gateway.Image))
+                       End Using
+
+                       ' A file of the EOF record alone brings the node no data, so it refuses to close.
+                       Dim empty As String = Path.ChangeExtension(Path.GetTempFileName(), ".hex")
+                       File.WriteAllLines(empty, {":00000001FF"})
+                       Using form As Form1 = Program(5, "3 (fast)", empty)
+                           Dim status As String = form.TextBox_StatusMessage.Text
+                           Assert.Equal(3, Count(status, "Handshake failed - refused by target!"))
+                           Assert.Contains("Programming aborted.", status)
+                           Assert.DoesNotContain("Success.", status)
+                           Assert.Equal("Start programming", form.Button_StartProgramming.Text)
                        End Using
                    End Sub)
         End Using
