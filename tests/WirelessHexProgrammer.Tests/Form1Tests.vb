@@ -28,12 +28,6 @@ Public Class Form1Tests
                End Sub)
     End Sub
 
-    Private Shared Function HexFile(lines As Integer, Optional extension As String = ".hex") As String
-        Dim file As String = Path.ChangeExtension(Path.GetTempFileName(), extension)
-        IO.File.WriteAllLines(file, Enumerable.Repeat(":10000000000102030405060708090A0B0C0D0E0F78", lines - 1).Concat({":00000001FF"}))
-        Return file
-    End Function
-
     <Fact>
     Public Sub Start_opens_Form1_with_its_tabs_ports_and_instruction()
         Using gateway As New GatewayProcess(5)

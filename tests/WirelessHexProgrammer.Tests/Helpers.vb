@@ -68,6 +68,13 @@ Friend Module Ui
         Return texts
     End Function
 
+    ' A temporary file of lines - 1 copies of one data record and the EOF record.
+    Function HexFile(lines As Integer, Optional extension As String = ".hex") As String
+        Dim file As String = Path.ChangeExtension(Path.GetTempFileName(), extension)
+        IO.File.WriteAllLines(file, Enumerable.Repeat(":10000000000102030405060708090A0B0C0D0E0F78", lines - 1).Concat({":00000001FF"}))
+        Return file
+    End Function
+
     ' A Form1 shown as the program shows it, with the saved settings at their defaults.
     Function NewForm1(Optional port As String = "") As Form1
         Global.WirelessHexProgrammer.My.MySettings.Default.Reset()

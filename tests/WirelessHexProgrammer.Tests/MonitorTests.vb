@@ -47,7 +47,7 @@ Public Class MonitorTests
                            ' Two answers that wait together are both listed from one receive event.
                            form.TextBox_senden.Text = "TO:7" & vbCr & "TO:8"
                            form.Button_send.PerformClick()
-                           Assert.True(Ui.WaitFor(Function() form.SerialPort_Debugging.BytesToRead >= 2 * "TO:7:OK".Length + 4))
+                           Assert.True(Ui.WaitFor(Function() form.SerialPort_Debugging.BytesToRead >= ("TO:7:OK" & vbCrLf & "TO:8:OK" & vbCrLf).Length))
                            ReceiveLine(form)
                            Assert.True(Ui.WaitFor(Function() form.ListView_advanced.Items(form.ListView_advanced.Items.Count - 1).Text = "Rx: TO:8:OK"))
 

@@ -90,9 +90,7 @@ Public Class ProgrammingTests
                        End Using
 
                        ' A file of the EOF record alone brings the node no data, so it refuses to close.
-                       Dim empty As String = Path.ChangeExtension(Path.GetTempFileName(), ".hex")
-                       File.WriteAllLines(empty, {":00000001FF"})
-                       Using form As Form1 = Program(5, "3 (fast)", empty)
+                       Using form As Form1 = Program(5, "3 (fast)", Ui.HexFile(1))
                            Dim status As String = form.TextBox_StatusMessage.Text
                            Assert.Equal(3, Count(status, "Handshake failed - refused by target!"))
                            Assert.Contains("Programming aborted.", status)
