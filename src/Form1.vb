@@ -480,7 +480,7 @@ Public Class Form1
     ' ########### clear log and progress ###########
 
     ' clone progress ...
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button_ClearLog.Click
+    Private Sub Button_ClearLog_Click(sender As Object, e As EventArgs) Handles Button_ClearLog.Click
         RichTextBox_RxTx.Clear()
         TextBox_StatusMessage.Clear()
         ProgressBar1.Value = 0 ' set progress bar to 0
@@ -871,7 +871,7 @@ Public Class Form1
     End Sub
 
     ' focus texbox on every end select change
-    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox_LineEnd.SelectedIndexChanged
+    Private Sub ComboBox_LineEnd_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox_LineEnd.SelectedIndexChanged
         TextBox_senden.Focus()
     End Sub
 
