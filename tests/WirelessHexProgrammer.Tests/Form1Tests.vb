@@ -1,8 +1,8 @@
 Imports AppSettings = WirelessHexProgrammer.My.MySettings
 
 ''' <summary>
-''' Jobs 1 to 4, 6 and 7: the start, the saved settings, the hex file, the port list, clearing the
-''' log and the window on top.
+''' The start, the saved settings, the hex file, the port list, clearing the log and the window
+''' on top.
 ''' </summary>
 Public Class Form1Tests
 

@@ -2,7 +2,7 @@ Imports System.IO.Ports
 Imports System.Reflection
 
 ''' <summary>
-''' Job 8: the serial monitor of the Advanced tab talking to the gateway stand-in.
+''' The serial monitor of the Advanced tab talking to the gateway stand-in.
 ''' </summary>
 Public Class MonitorTests
 

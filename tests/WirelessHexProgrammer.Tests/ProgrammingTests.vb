@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 5: "Start programming" through the gateway stand-in.
+''' "Start programming" through the gateway stand-in.
 ''' </summary>
 Public Class ProgrammingTests
 
