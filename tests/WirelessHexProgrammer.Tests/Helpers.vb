@@ -70,8 +70,13 @@ Friend Module Ui
 
     ' A temporary file of lines - 1 copies of one data record and the EOF record.
     Function HexFile(lines As Integer, Optional extension As String = ".hex") As String
+        Return HexFile(Enumerable.Repeat(":10000000000102030405060708090A0B0C0D0E0F78", lines - 1), extension)
+    End Function
+
+    ' A temporary file of the given records and the EOF record.
+    Function HexFile(records As IEnumerable(Of String), Optional extension As String = ".hex") As String
         Dim file As String = Path.ChangeExtension(Path.GetTempFileName(), extension)
-        IO.File.WriteAllLines(file, Enumerable.Repeat(":10000000000102030405060708090A0B0C0D0E0F78", lines - 1).Concat({":00000001FF"}))
+        IO.File.WriteAllLines(file, records.Concat({":00000001FF"}))
         Return file
     End Function
 

@@ -14,10 +14,7 @@ Public Class ProgrammingTests
     Private Shared Function HexFile(ByRef data As Byte(), Optional checksumDelta As Integer = 0) As String
         data = Enumerable.Range(0, 7 * 16 + 5).Select(Function(i) CByte((i * 7 + 3) And &HFF)).ToArray()
         Dim bytes As Byte() = data
-        Dim lines = Enumerable.Range(0, 8).Select(Function(n) Record(n * 16, bytes.Skip(n * 16).Take(16).ToArray(), If(n = 1, checksumDelta, 0)))
-        Dim file As String = Path.ChangeExtension(Path.GetTempFileName(), ".hex")
-        IO.File.WriteAllLines(file, lines.Concat({":00000001FF"}))
-        Return file
+        Return Ui.HexFile(Enumerable.Range(0, 8).Select(Function(n) Record(n * 16, bytes.Skip(n * 16).Take(16).ToArray(), If(n = 1, checksumDelta, 0))))
     End Function
 
     Private Shared Function Program(node As Integer, linesPerPacket As String, file As String) As Form1
